@@ -4,14 +4,19 @@ Public Class Form1
 
     Private Sub CmdCon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdCon.Click
         If SerialPort1.IsOpen = False Then
-            SerialPort1.PortName = COMPortBox.Text
-            ' A non-numeric baud rate throws here.
-            SerialPort1.BaudRate = BaudRate.Text
-            SerialPort1.Parity = IO.Ports.Parity.None
-            SerialPort1.DataBits = 8
-            SerialPort1.StopBits = IO.Ports.StopBits.One
-            SerialPort1.Open()
-            CmdCon.Text = "Close"
+            ' A non-numeric baud rate, or a port that is missing or in use, shows why and leaves the port closed.
+            Try
+                SerialPort1.PortName = COMPortBox.Text
+                SerialPort1.BaudRate = BaudRate.Text
+                SerialPort1.Parity = IO.Ports.Parity.None
+                SerialPort1.DataBits = 8
+                SerialPort1.StopBits = IO.Ports.StopBits.One
+                SerialPort1.ReadTimeout = 2000
+                SerialPort1.Open()
+                CmdCon.Text = "Close"
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
 
         Else
             SerialPort1.Close()
@@ -38,11 +43,14 @@ Public Class Form1
             d = DateTime.Now.Ticks / 10000
             SerialPort1.Write(out)
             responsetxt.Text = ">>" & out & responsetxt.Text
-            ' Only commands containing a question mark wait for a reply.
+            ' Only commands containing a question mark wait for a reply, for at most ReadTimeout ms from the send.
             isq = InStr(out, "?")
             If isq > 0 Then
                 Do While SerialPort1.BytesToRead = 0
-
+                    If DateTime.Now.Ticks / 10000 - d > SerialPort1.ReadTimeout Then
+                        MsgBox("NO REPLY!")
+                        Exit Sub
+                    End If
                 Loop
                 ' Measures the time to the first reply byte only.
                 rx = DateTime.Now.Ticks / 10000
@@ -54,13 +62,16 @@ Public Class Form1
                 Do While Not Mid(txt, txt.Length, 1) = vbCr
                     rdtext = rdtext & txt
                     Do While SerialPort1.BytesToRead = 0
-
+                        If DateTime.Now.Ticks / 10000 - d > SerialPort1.ReadTimeout Then
+                            MsgBox("NO REPLY!")
+                            Exit Sub
+                        End If
                     Loop
                     txt = SerialPort1.ReadExisting()
                 Loop
                 rdtext = rdtext & txt
-                ' Drops the last two characters, the ending carriage return and the one before it.
-                rdtext = Mid(rdtext, 1, rdtext.Length - 2)
+                ' Drops the last two characters, the ending carriage return and the one before it, or as many as there are.
+                rdtext = Mid(rdtext, 1, Math.Max(rdtext.Length - 2, 0))
                 rdtext = rdtext & " -->" & Str(rx) & " ms" & vbCr
                 responsetxt.Text = "<<" & rdtext & responsetxt.Text
             End If
