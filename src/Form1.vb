@@ -31,29 +31,28 @@ Public Class Form1
 
     Private Sub snd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles snd.Click
         Dim out As String
-        out = sendtxt.Text & Chr(13)
+        out = sendtxt.Text & vbCr
         If SerialPort1.IsOpen Then
             Dim d As Long
             Dim rx As Long
             Dim txt As String
             Dim rdtext As String
             Dim isq As Integer
-            ' Ticks are 100 ns, so dividing by 10000 gives milliseconds. The start time is taken
-            ' before Write, so the time includes sending the command.
-            d = DateTime.Now.Ticks / 10000
+            ' The start time is taken before Write, so the time includes sending the command.
+            d = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
             SerialPort1.Write(out)
             responsetxt.Text = ">>" & out & responsetxt.Text
             ' Only commands containing a question mark wait for a reply, for at most ReadTimeout ms from the send.
             isq = InStr(out, "?")
             If isq > 0 Then
                 Do While SerialPort1.BytesToRead = 0
-                    If DateTime.Now.Ticks / 10000 - d > SerialPort1.ReadTimeout Then
+                    If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - d > SerialPort1.ReadTimeout Then
                         MsgBox("NO REPLY!")
                         Exit Sub
                     End If
                 Loop
                 ' Measures the time to the first reply byte only.
-                rx = DateTime.Now.Ticks / 10000
+                rx = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
                 rx = rx - d
                 rdtext = ""
                 txt = SerialPort1.ReadExisting()
@@ -62,7 +61,7 @@ Public Class Form1
                 Do While Not Mid(txt, txt.Length, 1) = vbCr
                     rdtext = rdtext & txt
                     Do While SerialPort1.BytesToRead = 0
-                        If DateTime.Now.Ticks / 10000 - d > SerialPort1.ReadTimeout Then
+                        If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - d > SerialPort1.ReadTimeout Then
                             MsgBox("NO REPLY!")
                             Exit Sub
                         End If
