@@ -33,27 +33,27 @@ Public Class Form1
         Dim out As String
         out = sendtxt.Text & vbCr
         If SerialPort1.IsOpen Then
-            Dim d As Long
-            Dim rx As Long
+            Dim startMs As Long
+            Dim replyMs As Long
             Dim txt As String
             Dim rdtext As String
             Dim isq As Integer
             ' The start time is taken before Write, so the time includes sending the command.
-            d = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
+            startMs = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
             SerialPort1.Write(out)
             responsetxt.Text = ">>" & out & responsetxt.Text
             ' Only commands containing a question mark wait for a reply, for at most ReadTimeout ms from the send.
             isq = InStr(out, "?")
             If isq > 0 Then
                 Do While SerialPort1.BytesToRead = 0
-                    If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - d > SerialPort1.ReadTimeout Then
+                    If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - startMs > SerialPort1.ReadTimeout Then
                         MsgBox("NO REPLY!")
                         Exit Sub
                     End If
                 Loop
                 ' Measures the time to the first reply byte only.
-                rx = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
-                rx = rx - d
+                replyMs = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
+                replyMs = replyMs - startMs
                 rdtext = ""
                 txt = SerialPort1.ReadExisting()
                 ' ReadExisting can return a reply in pieces, so keep reading until a piece ends
@@ -61,7 +61,7 @@ Public Class Form1
                 Do While Not Mid(txt, txt.Length, 1) = vbCr
                     rdtext = rdtext & txt
                     Do While SerialPort1.BytesToRead = 0
-                        If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - d > SerialPort1.ReadTimeout Then
+                        If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - startMs > SerialPort1.ReadTimeout Then
                             MsgBox("NO REPLY!")
                             Exit Sub
                         End If
@@ -71,7 +71,7 @@ Public Class Form1
                 rdtext = rdtext & txt
                 ' Drops the last two characters, the ending carriage return and the one before it, or as many as there are.
                 rdtext = Mid(rdtext, 1, Math.Max(rdtext.Length - 2, 0))
-                rdtext = rdtext & " -->" & Str(rx) & " ms" & vbCr
+                rdtext = rdtext & " -->" & Str(replyMs) & " ms" & vbCr
                 responsetxt.Text = "<<" & rdtext & responsetxt.Text
             End If
         Else
