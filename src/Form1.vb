@@ -37,14 +37,12 @@ Public Class Form1
             Dim replyMs As Long
             Dim txt As String
             Dim rdtext As String
-            Dim isq As Integer
             ' The start time is taken before Write, so the time includes sending the command.
             startMs = DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond
             SerialPort1.Write(out)
             responsetxt.Text = ">>" & out & responsetxt.Text
             ' Only commands containing a question mark wait for a reply, for at most ReadTimeout ms from the send.
-            isq = InStr(out, "?")
-            If isq > 0 Then
+            If InStr(out, "?") > 0 Then
                 Do While SerialPort1.BytesToRead = 0
                     If DateTime.Now.Ticks / TimeSpan.TicksPerMillisecond - startMs > SerialPort1.ReadTimeout Then
                         MsgBox("NO REPLY!")
